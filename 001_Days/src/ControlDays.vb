@@ -169,7 +169,7 @@ Public Class ControlDays
 
     End Sub
 
-    Private Sub TextSizeLabel(Obj As Label, CurSize As Single, Texte As String, Optional Min As Single = 3)
+    Public Shared Sub TextSizeLabel(Obj As Label, CurSize As Single, Texte As String, Optional Min As Single = 3)
         Try
             Obj.Text = Texte
             ' Ajustement de Taille du texte
@@ -196,7 +196,7 @@ Public Class ControlDays
         End Try
 
     End Sub
-    Private Function Rotation_Vent(Im1 As Image, Angle As Double) As Image
+    Public Shared Function Rotation_Vent(Im1 As Image, Angle As Double) As Image
         If Im1 Is Nothing Then Return Nothing
 
         Dim Img = New Bitmap(Im1)

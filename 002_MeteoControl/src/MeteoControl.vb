@@ -93,6 +93,10 @@ Partial Public Class Meteo
                 Next
             Else
                 Watcher = New GeoCoordinateWatcher
+                If MCityAutoLocalisation Then
+                    AddHandler Watcher.StatusChanged, AddressOf Watcher_StatusChanged
+                    Watcher.Start()
+                End If
             End If
 
         End Set
@@ -971,6 +975,8 @@ Partial Public Class Meteo
             Select Case MView
                 Case TypeView.OneDay
                     PictureBox_MeteoOne.Image = GetIcone(NwIcone)
+                    ' The error branch below stops the captions; data restarts them while meteo is on.
+                    NextText.Enabled = MEnableMeteo
                 Case TypeView.OneDayIcon
                     PictureBox_DayIco.Image = GetIcone(NwIcone)
                 Case TypeView.SeveralDays
@@ -1174,7 +1180,7 @@ Partial Public Class Meteo
                     End If
                 Case 7
                     If MWind Then
-                        TextSizeLabel(Label_OneDay, Font.Size, MLWindSpeed, 3)
+                        TextSizeLabel(Label_OneDay, Font.Size, MLWindSpeed + " " + CStr(NwWindSpeed), 3)
                     Else
                         PosTexte += 1
                         Continue Do

@@ -7,7 +7,29 @@ Public Module ModGetData
     ''' </summary>
     Public PMeteo As New ClassMeteo.Meteo
 
-    ''' <summary>Return forecast data from OpenWeatherMap web query (imperial or metric system)</summary>
+    ''' <summary>
+    ''' The current conditions, taken from the first reading of the last fetch and blanked after a
+    ''' failed one; Meteo shows them and FrmDayInfo reads the town.
+    ''' </summary>
+    Public NwDay As Date
+    Public NwTown As String = String.Empty
+    Public NwDescription As String = String.Empty
+    Public NwHumidity As String = String.Empty
+    Public NwIcone As String = String.Empty
+    Public NwPressure As String = String.Empty
+    Public NwTemp As String = String.Empty
+    Public NwTempMin As String = String.Empty
+    Public NwTempMax As String = String.Empty
+    Public NwWinDeg As Integer
+    Public NwWindSpeed As Double
+
+    ''' <summary>
+    ''' True while the detail window is open.
+    ''' </summary>
+    Public InfoView As Boolean
+
+    ''' <summary>Return forecast data from OpenWeatherMap web query (imperial or metric system); the
+    ''' environment variable OPENWEATHERMAP_URL, when set, replaces the service's base address</summary>
     ''' <param name="Clef">Webservice clef access</param>
     ''' <param name="Lat">Latitude</param>
     ''' <param name="Lon">Longitude</param>
@@ -19,7 +41,7 @@ Public Module ModGetData
                 ' Units default to imperial; only Metric = True asks for metric.
                 Dim Utype As String = "imperial"
                 If Metric Then Utype = "metric"
-                Dim data As Byte() = web.DownloadData(String.Format("https://api.openweathermap.org/data/2.5/forecast?lat={0}&lon={1}&exclude=minutely&lang={2}&units={3}&appid={4}", Lat, Lon, Lang, Utype, Clef))
+                Dim data As Byte() = web.DownloadData(String.Format(If(Environment.GetEnvironmentVariable("OPENWEATHERMAP_URL"), "https://api.openweathermap.org") + "/data/2.5/forecast?lat={0}&lon={1}&exclude=minutely&lang={2}&units={3}&appid={4}", Lat, Lon, Lang, Utype, Clef))
                 Dim ret As String = New System.Text.UTF8Encoding().GetString(data)
                 Console.WriteLine(ret)
 
