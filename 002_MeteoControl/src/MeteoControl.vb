@@ -884,12 +884,14 @@ Partial Public Class Meteo
     End Enum
 
     ''' <summary>
-    ''' Layout is re-applied and AffPicture is called on every paint, so in SeveralDays the day
-    ''' tiles are rebuilt each time the control paints.
+    ''' While meteo is on, layout is re-applied and AffPicture is called on every paint, so in
+    ''' SeveralDays the day tiles are rebuilt each time the control paints.
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         'Call the OnPaint method of the base class.
         MyBase.OnPaint(e)
+        ' While meteo is off, the views stay as Timer_Meteo and the EnableMeteo setter left them.
+        If Not MEnableMeteo Then Return
         Select Case MView
             Case TypeView.OneDayIcon
                 PictureBox_DayIco.Dock = DockStyle.Fill

@@ -1,0 +1,104 @@
+''' <summary>
+''' The fetch, through the forecast stand-in that test.sh starts (OPENWEATHERMAP_URL).
+''' </summary>
+Public Class ForecastTests
+
+    ''' <summary>
+    ''' Job 2: the forecast for the coordinates, covering today and the next four days, in the
+    ''' chosen units; a wrong key gives False and no forecast.
+    ''' </summary>
+    <Fact>
+    Public Sub GetMeteoFillsTheForecastOrFails()
+        Assert.True(GetMeteo(Key, "48.85", "2.35", "en", True))
+        Dim Metric As ClassMeteo.Meteo = PMeteo
+        Assert.Equal("48.85°N 2.35°E", Metric.city.name)
+        For Day As Integer = 0 To 4
+            Assert.Contains(Metric.list, Function(R) CDate(R.dt_txt).Date = Date.Today.AddDays(Day))
+        Next
+
+        Assert.True(GetMeteo(Key, "48.85", "2.35", "en", False))
+        Assert.InRange(PMeteo.list(0).main.temp - (Metric.list(0).main.temp * 9 / 5 + 32), -0.05, 0.05)
+
+        Assert.False(GetMeteo("wrong", "48.85", "2.35", "en", True))
+        Assert.Null(PMeteo)
+    End Sub
+
+    ''' <summary>
+    ''' Job 3: the first timer tick fetches for CityLat/CityLon in the chosen units and fills the
+    ''' Now values and MeteoData.
+    ''' </summary>
+    <Fact>
+    Public Sub MeteoFetchesOnItsFirstTick()
+        Using F As New Form(), M As New Meteo With {.APIKey = Key, .CityAutoLocation = False, .CityLat = "45.5", .CityLon = "-73.57", .Units = Meteo.TypeUnits.Imperial}
+            F.Controls.Add(M)
+            F.Show()
+            M.EnableMeteo = True
+            Assert.True(WaitFor(Function() M.NowTown = "45.50°N 73.57°W", 15))
+            Dim Reading As ClassMeteo.List = M.MeteoData.list(0)
+            Assert.Equal(CDate(Reading.dt_txt), M.NowDate)
+            Assert.Equal(CStr(Reading.main.humidity), M.NowHumidity)
+            Assert.Equal(CStr(Reading.wind.deg), M.NowWindCompass)
+
+            Assert.True(GetMeteo(Key, "45.5", "-73.57", "En", True))
+            Assert.InRange(CDbl(M.NowTemperature) - (PMeteo.list(0).main.temp * 9 / 5 + 32), -0.05, 0.05)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Job 4: with CityAutoLocation on, the location device's position is fetched as soon as it
+    ''' is ready, before the first timer tick; without a position there is none.
+    ''' </summary>
+    <Fact>
+    Public Sub AutoLocationFeedsTheFetch()
+        Environment.SetEnvironmentVariable("GEO_POSITION", Nothing)
+        Using F As New Form(), M As New Meteo With {.APIKey = Key}
+            Assert.Equal(String.Empty, M.GetLocationProperty())
+            Environment.SetEnvironmentVariable("GEO_POSITION", "-33.87;151.21")
+            F.Controls.Add(M)
+            F.Show()
+            M.EnableMeteo = True
+            Assert.True(WaitFor(Function() M.NowTown = "33.87°S 151.21°E", 4))
+        End Using
+        Environment.SetEnvironmentVariable("GEO_POSITION", Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Job 10: a wrong key shows the error picture and blank Now values; EnableMeteo = False then
+    ''' clears the view.
+    ''' </summary>
+    <Fact>
+    Public Sub WrongKeyShowsTheErrorPicture()
+        NwTown = "Town"
+        Using F As New Form(), M As New Meteo With {.APIKey = "wrong", .CityAutoLocation = False, .CityLat = "10", .CityLon = "10"}
+            F.Controls.Add(M)
+            F.Show()
+            M.EnableMeteo = True
+            Assert.True(WaitFor(Function() M.NowTown = String.Empty, 15))
+            Assert.True(WaitFor(Function() M.PictureBox_MeteoOne.Image IsNot Nothing, 2))
+            Assert.Equal(String.Empty, M.NowTemperature)
+            Assert.Null(M.MeteoData)
+
+            M.EnableMeteo = False
+            Assert.Null(M.PictureBox_MeteoOne.Image)
+            Assert.Equal(String.Empty, M.Label_OneDay.Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Job 10: without an API key meteo switches itself off at the first tick, and the next tick
+    ''' hides the views.
+    ''' </summary>
+    <Fact>
+    Public Sub NoKeySwitchesMeteoOff()
+        Using F As New Form(), M As New Meteo With {.CityAutoLocation = False}
+            F.Controls.Add(M)
+            F.Show()
+            M.EnableMeteo = True
+            Assert.True(WaitFor(Function() Not M.EnableMeteo, 15))
+            Assert.True(WaitFor(Function() Not M.TableLayoutPanel_OneDay.Visible, 15))
+            Assert.False(M.Panel_MultiDays.Visible)
+            Assert.False(M.PictureBox_DayIco.Visible)
+        End Using
+    End Sub
+
+End Class
