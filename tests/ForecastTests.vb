@@ -12,9 +12,7 @@ Public Class ForecastTests
         Assert.True(GetMeteo(Key, "48.85", "2.35", "en", True))
         Dim Metric As ClassMeteo.Meteo = PMeteo
         Assert.Equal("48.85°N 2.35°E", Metric.city.name)
-        For Day As Integer = 0 To 4
-            Assert.Contains(Metric.list, Function(R) CDate(R.dt_txt).Date = Date.Today.AddDays(Day))
-        Next
+        Assert.All(Enumerable.Range(0, 5), Sub(Day) Assert.Contains(Metric.list, Function(R) CDate(R.dt_txt).Date = Date.Today.AddDays(Day)))
 
         Assert.True(GetMeteo(Key, "48.85", "2.35", "en", False))
         Assert.InRange(PMeteo.list(0).main.temp - (Metric.list(0).main.temp * 9 / 5 + 32), -0.05, 0.05)
