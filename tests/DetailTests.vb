@@ -48,7 +48,7 @@ Public Class DetailTests
             W.Show()
             W.Button_Moins.PerformClick()
             Assert.Equal("0°", W.Label_Temp.Text)
-            Assert.Equal("3.6 Km/H", W.Label_Wind.Text)
+            Assert.Equal(CStr(3.6) & " Km/H", W.Label_Wind.Text)
             For I As Integer = 1 To 8
                 W.Button_Plus.PerformClick()
             Next
