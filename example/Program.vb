@@ -16,8 +16,9 @@ Module Program
         F.Controls.Add(M)
         ' The detail window is placed in screen coordinates: the host gives where its control's parent is.
         AddHandler F.Shown, Sub()
-                                 M.DeltaLeft = F.PointToScreen(Point.Empty).X
-                                 M.DeltaTop = F.PointToScreen(Point.Empty).Y
+                                 Dim Origin As Point = F.PointToScreen(Point.Empty)
+                                 M.DeltaLeft = Origin.X
+                                 M.DeltaTop = Origin.Y
                              End Sub
         Application.Run(F)
     End Sub

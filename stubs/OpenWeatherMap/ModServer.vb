@@ -83,17 +83,12 @@ Module ModServer
             {"ciel dégagé", "peu nuageux", "partiellement nuageux", "nuageux", "averses", "pluie", "orage", "neige", "brume"},
             {"clear sky", "few clouds", "scattered clouds", "broken clouds", "shower rain", "rain", "thunderstorm", "snow", "mist"})
         Dim Description As String = Names(Array.IndexOf({"01", "02", "03", "04", "09", "10", "11", "13", "50"}, Icon))
-        Dim FeelsLike As Double = Temp - 0.3 * Speed
-        If Imperial Then
-            Temp = Temp * 9 / 5 + 32
-            FeelsLike = FeelsLike * 9 / 5 + 32
-            Speed *= 2.23694
-        End If
+        Dim Degrees = Function(Celsius As Double) Math.Round(If(Imperial, Celsius * 9 / 5 + 32, Celsius), 2)
         Return New With {
             .dt_txt = Time.ToString("yyyy-MM-dd HH:mm:ss", Invariant),
-            .main = New With {.temp = Math.Round(Temp, 2), .feels_like = Math.Round(FeelsLike, 2), .temp_min = Math.Round(Temp - 1.5, 2), .temp_max = Math.Round(Temp + 1.5, 2), .pressure = CInt(1013 - 20 * Wave), .humidity = Humidity},
+            .main = New With {.temp = Degrees(Temp), .feels_like = Degrees(Temp - 0.3 * Speed), .temp_min = Degrees(Temp - 1.5), .temp_max = Degrees(Temp + 1.5), .pressure = CInt(1013 - 20 * Wave), .humidity = Humidity},
             .weather = {New With {.description = Description, .icon = Icon & If(Solar >= 6 AndAlso Solar < 18, "d", "n")}},
             .clouds = New With {.all = Clouds},
-            .wind = New With {.speed = Math.Round(Speed, 2), .deg = CInt(((Lon * 3 + Lat * 2 + Hours * 5) Mod 360 + 360) Mod 360) Mod 360}}
+            .wind = New With {.speed = Math.Round(If(Imperial, Speed * 2.23694, Speed), 2), .deg = CInt(((Lon * 3 + Lat * 2 + Hours * 5) Mod 360 + 360) Mod 360) Mod 360}}
     End Function
 End Module
