@@ -2,7 +2,8 @@ Public Class DaysTests
 
     ''' <summary>
     ''' Job 1: the tile shows its data; MeteoDetail shows the bottom row and sways the compass, faster
-    ''' for stronger wind, or hides the row; a click on one of its parts reaches the host.
+    ''' for stronger wind, releasing each turned copy, or hides the row; a click on one of its parts
+    ''' reaches the host.
     ''' </summary>
     <Fact>
     Public Sub TileShowsDataAndDetailRow()
@@ -15,6 +16,9 @@ Public Class DaysTests
             Assert.Equal(50, D.TableLayoutPanel_Main.RowStyles(2).Height)
             Assert.Equal(70, D.Timer_Vent.Interval)
             Assert.True(WaitFor(Function() D.PictureBox_Vent.Image IsNot Nothing, 2))
+            Dim Turned As Image = D.PictureBox_Vent.Image
+            Assert.True(WaitFor(Function() D.PictureBox_Vent.Image IsNot Turned, 2))
+            Assert.Throws(Of ArgumentException)(Function() Turned.Width)
 
             D.MeteoWinSpeed = 99
             D.Refresh()

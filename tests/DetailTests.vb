@@ -39,10 +39,11 @@ Public Class DetailTests
 
     ''' <summary>
     ''' Plus and Minus stop at the ends of the list; the wind is shown in the chosen units; the
-    ''' strip names today and the next four days.
+    ''' strip names today and the next four days, or from tomorrow when no reading is left today.
     ''' </summary>
     <Fact>
     Public Sub DetailWindowStepsThroughTheReadings()
+        Dim Strip = Function(W As FrmDayInfo) {W.Label1.Text, W.Label2.Text, W.Label3.Text, W.Label4.Text, W.Label5.Text}
         PMeteo = Forecast(1, 2, 3, 1, 1)
         Using W As New FrmDayInfo With {.Metric = True}
             W.Show()
@@ -53,7 +54,12 @@ Public Class DetailTests
                 W.Button_Plus.PerformClick()
             Next
             Assert.Equal("7°", W.Label_Temp.Text)
-            Assert.Equal(Enumerable.Range(0, 5).Select(Function(I) Format(Date.Today.AddDays(I), "ddd d")), {W.Label1.Text, W.Label2.Text, W.Label3.Text, W.Label4.Text, W.Label5.Text})
+            Assert.Equal(Enumerable.Range(0, 5).Select(Function(I) Format(Date.Today.AddDays(I), "ddd d")), Strip(W))
+        End Using
+        PMeteo = Forecast(0, 1, 1, 1, 1, 1)
+        Using W As New FrmDayInfo
+            W.Show()
+            Assert.Equal(Enumerable.Range(1, 5).Select(Function(I) Format(Date.Today.AddDays(I), "ddd d")), Strip(W))
         End Using
     End Sub
 

@@ -44,7 +44,8 @@ Public Class ForecastTests
 
     ''' <summary>
     ''' Job 4: with CityAutoLocation on, the location device's position is fetched as soon as it
-    ''' is ready, before the first timer tick; without a position there is none.
+    ''' is ready, before the first timer tick; without a position there is none; the position
+    ''' keeps a dot decimal in a comma culture.
     ''' </summary>
     <Fact>
     Public Sub AutoLocationFeedsTheFetch()
@@ -52,6 +53,13 @@ Public Class ForecastTests
         Using F As New Form(), M As New Meteo With {.APIKey = Key}
             Assert.Equal(String.Empty, M.GetLocationProperty())
             Environment.SetEnvironmentVariable("GEO_POSITION", "-33.87;151.21")
+            Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+            Try
+                Assert.Equal("-33.87;151.21", M.GetLocationProperty())
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = Culture
+            End Try
             F.Controls.Add(M)
             F.Show()
             M.EnableMeteo = True

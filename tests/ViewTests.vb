@@ -54,21 +54,33 @@ Public Class ViewTests
     End Sub
 
     ''' <summary>
-    ''' Job 7: one tile per day from today, with the day's third reading when it has more than two
-    ''' and its last one otherwise; DetailSeveralDays and ShowPic reach the tiles.
+    ''' Job 7: no tile before the first fetch, then one tile per day from today, with the day's third
+    ''' reading when it has more than two and its last one otherwise; DetailSeveralDays, ShowPic and
+    ''' the units' wind speed reach the tiles. With no reading left today the tiles start tomorrow,
+    ''' and each redraw releases the old tiles.
     ''' </summary>
     <Fact>
     Public Sub SeveralDaysShowsOneTilePerDay()
-        PMeteo = Forecast(2, 4, 1)
+        PMeteo = New ClassMeteo.Meteo
         Using M As New Meteo With {.NbDaysView = Meteo.MultiViews.Day3, .CityAutoLocation = False}
             M.EnableMeteo = True
+            M.View = Meteo.TypeView.SeveralDays
+            Assert.Empty(M.Panel_MultiDays.Controls)
+            PMeteo = Forecast(2, 4, 1)
             M.DetailSeveralDays = True
             M.ShowPic = Meteo.TypeImage.Zoom
-            M.View = Meteo.TypeView.SeveralDays
             Dim Tiles As ControlDays() = M.Panel_MultiDays.Controls.OfType(Of ControlDays).ToArray()
             Assert.Equal({"1.0°", "4.0°", "6.0°"}, Tiles.Select(Function(T) T.MeteoTemp))
             Assert.Equal(Enumerable.Range(0, 3).Select(Function(I) Format(Date.Today.AddDays(I), "dddd d")), Tiles.Select(Function(T) T.MeteoDate))
-            Assert.All(Tiles, Sub(T) Assert.True(T.MeteoDetail AndAlso T.ShowPic = PictureBoxSizeMode.Zoom))
+            Assert.All(Tiles, Sub(T) Assert.True(T.MeteoDetail AndAlso T.ShowPic = PictureBoxSizeMode.Zoom AndAlso T.MeteoWinSpeed = 4))
+
+            PMeteo = Forecast(0, 2, 4, 1)
+            M.Units = Meteo.TypeUnits.Imperial
+            M.Refresh()
+            Dim Later As ControlDays() = M.Panel_MultiDays.Controls.OfType(Of ControlDays).ToArray()
+            Assert.Equal(Enumerable.Range(1, 3).Select(Function(I) Format(Date.Today.AddDays(I), "dddd d")), Later.Select(Function(T) T.MeteoDate))
+            Assert.All(Later, Sub(T) Assert.Equal(1, T.MeteoWinSpeed))
+            Assert.All(Tiles, Sub(T) Assert.True(T.IsDisposed))
         End Using
     End Sub
 

@@ -121,7 +121,10 @@ Public Class ControlDays
     ''' -6 to +6 degrees, because it reverses only after passing Delta_Vent.
     ''' </summary>
     Private Sub Timer_Vent_Tick(sender As Object, e As EventArgs) Handles Timer_Vent.Tick
+        ' The previous turned copy is released once the new one is shown.
+        Dim Previous As Image = PictureBox_Vent.Image
         PictureBox_Vent.Image = Rotation_Vent(Bousole, Sauve_Vent01 + Pos_Vent01)
+        If Previous IsNot Nothing Then Previous.Dispose()
         If Pos_Vent01 > Delta_Vent Then
             Add_Vent01 = -1
         End If
@@ -177,7 +180,10 @@ Public Class ControlDays
             ' The font shrinks in 0.5 steps from CurSize until the text fits the label. For
             ' example, 9 can go down to 3.5, and below that Min is used.
             While CurSize > Min
-                Dim size As Size = TextRenderer.MeasureText(Obj.Text, New Font(Obj.Font.Name, CurSize))
+                Dim size As Size
+                Using MeasureFont As New Font(Obj.Font.Name, CurSize)
+                    size = TextRenderer.MeasureText(Obj.Text, MeasureFont)
+                End Using
                 If size.Height > Obj.Height OrElse size.Width > Obj.Width Then
                     CurSize = CurSize - Step01
                 Else
@@ -276,6 +282,8 @@ Public Class ControlDays
         ' infers the fourth.
         ReDim Preserve P_image(0 To 2)
         Gr_Image_Tournee.DrawImage(Img, P_image)
+        Gr_Image_Tournee.Dispose()
+        Img.Dispose()
 
         Return FinalImage
 

@@ -8,7 +8,7 @@ Public Class ClassGPS
         Public Property place_id() As Integer
         Public Property licence() As String
         Public Property osm_type() As String
-        Public Property osm_id() As Integer
+        Public Property osm_id() As Long
         Public Property boundingbox() As String()
         ''' <summary>
         ''' Coordinates are kept as text and default to "", so an unfilled result gives an empty
@@ -43,7 +43,7 @@ Public Class ClassGPS
         Public Property place_id() As Integer
         Public Property licence() As String
         Public Property osm_type() As String
-        Public Property osm_id() As Integer
+        Public Property osm_id() As Long
         ''' <summary>
         ''' Unlike FindLatLon, these have no default, so unset coordinates are Nothing.
         ''' </summary>

@@ -287,6 +287,8 @@ Public Class FrmDayInfo
         Vent.Enabled = True
 
         ' Changement des icones et labels des 5 jours
+        ' Days count from today, or from the first reading when none is left for today.
+        Dim FirstDay As Date = If(CDate(PMeteo.list(0).dt_txt) > Now, CDate(PMeteo.list(0).dt_txt), Now)
         For jour As Integer = 0 To 4
             ' Recherche de l'index à affiché pour 1 jour
             Dim MIndex As Integer = -1
@@ -296,9 +298,9 @@ Public Class FrmDayInfo
 
             ' The whole list is scanned once for each of the five days.
             For a As Integer = 0 To PMeteo.list.Length - 1
-                ' Each reading is matched on year, month and day against today plus jour, in local
-                ' time. CDate parses dt_txt with the current culture.
-                If CDate(PMeteo.list(a).dt_txt).Year = Now.AddDays(jour).Year AndAlso CDate(PMeteo.list(a).dt_txt).Month = Now.AddDays(jour).Month AndAlso CDate(PMeteo.list(a).dt_txt).Day = Now.AddDays(jour).Day Then
+                ' Each reading is matched on year, month and day against FirstDay plus jour, in
+                ' local time. CDate parses dt_txt with the current culture.
+                If CDate(PMeteo.list(a).dt_txt).Year = FirstDay.AddDays(jour).Year AndAlso CDate(PMeteo.list(a).dt_txt).Month = FirstDay.AddDays(jour).Month AndAlso CDate(PMeteo.list(a).dt_txt).Day = FirstDay.AddDays(jour).Day Then
                     If MIndex = -1 Then MIndex = a
                     MnJour += 1
                 End If
@@ -308,8 +310,8 @@ Public Class FrmDayInfo
             If MnJour > 2 Then
                 ' A day with three or more readings shows its third one, i.e. the first index plus
                 ' two. A day with one or two readings shows its last one. For example, readings
-                ' starting at index 3 give index 5. Every one of the five days must have at least
-                ' one reading, since none found would leave MIndex at -2.
+                ' starting at index 3 give index 5. Counted from FirstDay, the five-day forecast
+                ' has readings for each of the five days.
                 MIndex += 2
             Else
                 MIndex += MnJour - 1
@@ -400,8 +402,10 @@ Public Class FrmDayInfo
     '''     gere la rotation de l'étoile du vent.. pas du vent.
     ''' </summary>
     Private Sub Vent1_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Vent.Tick
-        ' Rotation de l'image
+        ' Rotation de l'image; the previous turned copy is released.
+        Dim Previous As Image = PictureBox_Vent1.Image
         PictureBox_Vent1.Image = Rotation_Vent(PictureBox_Vent.Image, Sauve_Vent + Pos_Vent)
+        If Previous IsNot Nothing Then Previous.Dispose()
 
         ' Calcul des variations
         If Pos_Vent > Delta_Vent Then Add_Vent = -1

@@ -904,7 +904,7 @@ Partial Public Class Meteo
                 TableLayoutPanel_OneDay.Visible = True
                 Panel_MultiDays.Visible = False
             Case TypeView.SeveralDays
-                PictureBox_DayIco.Visible = True
+                PictureBox_DayIco.Visible = False
                 TableLayoutPanel_OneDay.Visible = False
                 Panel_MultiDays.Visible = True
                 Panel_MultiDays.Dock = DockStyle.Fill
@@ -926,7 +926,7 @@ Partial Public Class Meteo
                 TableLayoutPanel_OneDay.Visible = True
                 Panel_MultiDays.Visible = False
             Case TypeView.SeveralDays
-                PictureBox_DayIco.Visible = True
+                PictureBox_DayIco.Visible = False
                 TableLayoutPanel_OneDay.Visible = False
                 Panel_MultiDays.Visible = True
                 Panel_MultiDays.Dock = DockStyle.Fill
@@ -982,22 +982,29 @@ Partial Public Class Meteo
                 Case TypeView.OneDayIcon
                     PictureBox_DayIco.Image = GetIcone(NwIcone)
                 Case TypeView.SeveralDays
-                    ' Old tiles are removed before new ones are added, so repeated calls never
-                    ' stack tiles.
+                    ' Old tiles are disposed and removed before new ones are added, so repeated
+                    ' calls never stack tiles nor keep their handles and compass timers.
+                    For Each Old As Control In Panel_MultiDays.Controls.Cast(Of Control).ToArray()
+                        Old.Dispose()
+                    Next
                     Panel_MultiDays.Controls.Clear()
+                    ' Before the first fetch there is no forecast to show.
+                    If PMeteo Is Nothing OrElse PMeteo.list Is Nothing Then Exit Select
                     'Page 5Days
                     Dim TempWidth As Double = Panel_MultiDays.Width / MNbDaysView
+                    ' Days count from today, or from the first reading when none is left for today.
+                    Dim FirstDay As Date = If(CDate(PMeteo.list(0).dt_txt) > Now, CDate(PMeteo.list(0).dt_txt), Now)
                     For i = 0 To MNbDaysView - 1
                         Dim Pos As Integer = -1
                         Dim Nb As Integer = 0
-                        ' Pos becomes the first list index whose date is today plus i days, and Nb
-                        ' counts all entries with that date.
+                        ' Pos becomes the first list index whose date is FirstDay plus i days, and
+                        ' Nb counts all entries with that date.
                         For index = 0 To PMeteo.list.Length - 1
                             ' Compares calendar dates only. dt_txt is parsed by CDate under the
                             ' current culture.
-                            If CDate(PMeteo.list(index).dt_txt).Year = Now.AddDays(i).Year Then
-                                If CDate(PMeteo.list(index).dt_txt).Month = Now.AddDays(i).Month Then
-                                    If CDate(PMeteo.list(index).dt_txt).Day = Now.AddDays(i).Day Then
+                            If CDate(PMeteo.list(index).dt_txt).Year = FirstDay.AddDays(i).Year Then
+                                If CDate(PMeteo.list(index).dt_txt).Month = FirstDay.AddDays(i).Month Then
+                                    If CDate(PMeteo.list(index).dt_txt).Day = FirstDay.AddDays(i).Day Then
                                         If Pos = -1 Then Pos = index
                                         Nb += 1
                                     End If
@@ -1005,9 +1012,8 @@ Partial Public Class Meteo
                             End If
                         Next
                         ' Picks the third entry of the day when it has more than two, otherwise
-                        ' its last one. With no entry for the day, Pos ends at -2 and list(Pos)
-                        ' below throws, so the forecast must cover every one of the MNbDaysView
-                        ' days.
+                        ' its last one. Counted from FirstDay, the five-day forecast has entries
+                        ' for each of the MNbDaysView days.
                         If Nb > 2 Then
                             Pos += 2
                         Else
@@ -1026,9 +1032,10 @@ Partial Public Class Meteo
                             ' Example: 12.34 gives "12.3°".
                             .MeteoTemp = Format(PMeteo.list(Pos).main.temp, "###0.0") + "°"
                             .MeteoDetail = MDetailFive
-                            ' The factor 3.6 turns metres per second into kilometres per hour,
-                            ' e.g. 5 becomes 18.
-                            .MeteoWinSpeed = PMeteo.list(Pos).wind.speed * 3.6
+                            ' In metric units the factor 3.6 turns metres per second into
+                            ' kilometres per hour, e.g. 5 becomes 18; imperial speeds are already
+                            ' in miles per hour.
+                            .MeteoWinSpeed = PMeteo.list(Pos).wind.speed * If(MUnits = TypeUnits.Metric, 3.6, 1)
                             .MeteoWindeg = PMeteo.list(Pos).wind.deg
                             .MeteoIcone = GetIcone(PMeteo.list(Pos).weather(0).icon)
                             .ForeColor = ForeColor
@@ -1050,6 +1057,9 @@ Partial Public Class Meteo
             PictureBox_MeteoOne.Image = MeteoControlByteArrayToImage(MError)
             NextText.Enabled = False
             PictureBox_DayIco.Image = MeteoControlByteArrayToImage(MError)
+            For Each Old As Control In Panel_MultiDays.Controls.Cast(Of Control).ToArray()
+                Old.Dispose()
+            Next
             Panel_MultiDays.Controls.Clear()
         End If
         ' Processes pending messages so the new images are drawn before returning.
@@ -1320,6 +1330,9 @@ Partial Public Class Meteo
 
             ' While meteo is off, every tick clears and hides all views and stops any running
             ' fetch.
+            For Each Old As Control In Panel_MultiDays.Controls.Cast(Of Control).ToArray()
+                Old.Dispose()
+            Next
             Panel_MultiDays.Controls.Clear()
             Panel_MultiDays.Visible = False
             NextText.Enabled = False
@@ -1502,17 +1515,18 @@ Partial Public Class Meteo
 
     ''' <summary>
     ''' Blocks the calling thread for up to one second while the position is found; False suppresses
-    ''' the permission prompt. The numbers use the current culture's decimal separator, whereas
-    ''' Watcher_StatusChanged forces a dot.
+    ''' the permission prompt. The numbers take a dot decimal separator whatever the current culture,
+    ''' as in Watcher_StatusChanged.
     ''' </summary>
     Public Function GetLocationProperty() As String
         Dim Watcher As New GeoCoordinateWatcher(GeoPositionAccuracy.High)
         Watcher.TryStart(False, TimeSpan.FromMilliseconds(1000))
         Dim Coordinate As GeoCoordinate = Watcher.Position.Location
+        Watcher.Dispose()
         ' An unknown position gives an empty string, which Background_Meteo_DoWork treats as no
         ' location.
         If Not Coordinate.IsUnknown Then
-            Return Coordinate.Latitude.ToString() + ";" + Coordinate.Longitude.ToString()
+            Return Coordinate.Latitude.ToString(Globalization.CultureInfo.InvariantCulture) + ";" + Coordinate.Longitude.ToString(Globalization.CultureInfo.InvariantCulture)
         Else
             Return String.Empty
         End If
