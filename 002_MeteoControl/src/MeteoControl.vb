@@ -982,11 +982,8 @@ Partial Public Class Meteo
                 Case TypeView.OneDayIcon
                     PictureBox_DayIco.Image = GetIcone(NwIcone)
                 Case TypeView.SeveralDays
-                    ' Old tiles are disposed and removed before new ones are added, so repeated
-                    ' calls never stack tiles nor keep their handles and compass timers.
-                    For Each Old As Control In Panel_MultiDays.Controls.Cast(Of Control).ToArray()
-                        Old.Dispose()
-                    Next
+                    ' Old tiles are removed before new ones are added, so repeated calls never
+                    ' stack tiles; Panel_MultiDays_ControlRemoved disposes them.
                     Panel_MultiDays.Controls.Clear()
                     ' Before the first fetch there is no forecast to show.
                     If PMeteo Is Nothing OrElse PMeteo.list Is Nothing Then Exit Select
@@ -1057,13 +1054,17 @@ Partial Public Class Meteo
             PictureBox_MeteoOne.Image = MeteoControlByteArrayToImage(MError)
             NextText.Enabled = False
             PictureBox_DayIco.Image = MeteoControlByteArrayToImage(MError)
-            For Each Old As Control In Panel_MultiDays.Controls.Cast(Of Control).ToArray()
-                Old.Dispose()
-            Next
             Panel_MultiDays.Controls.Clear()
         End If
         ' Processes pending messages so the new images are drawn before returning.
         Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' A tile taken off the panel is disposed, so it keeps neither its handles nor its compass timer.
+    ''' </summary>
+    Private Sub Panel_MultiDays_ControlRemoved(sender As Object, e As ControlEventArgs) Handles Panel_MultiDays.ControlRemoved
+        e.Control.Dispose()
     End Sub
 
     Private Sub MultiMeteo_Click(sender As Object, e As EventArgs)
@@ -1330,9 +1331,6 @@ Partial Public Class Meteo
 
             ' While meteo is off, every tick clears and hides all views and stops any running
             ' fetch.
-            For Each Old As Control In Panel_MultiDays.Controls.Cast(Of Control).ToArray()
-                Old.Dispose()
-            Next
             Panel_MultiDays.Controls.Clear()
             Panel_MultiDays.Visible = False
             NextText.Enabled = False
