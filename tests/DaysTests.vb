@@ -1,7 +1,7 @@
 Public Class DaysTests
 
     ''' <summary>
-    ''' Job 1: the tile shows its data; MeteoDetail shows the bottom row and sways the compass, faster
+    ''' The tile shows its data; MeteoDetail shows the bottom row and sways the compass, faster
     ''' for stronger wind, releasing each turned copy, or hides the row; a click on one of its parts
     ''' reaches the host.
     ''' </summary>

@@ -1,7 +1,7 @@
 Public Class DetailTests
 
     ''' <summary>
-    ''' Jobs 8 and 9: a click on the control opens the detail window below it, rounded, in the
+    ''' A click on the control opens the detail window below it, rounded, in the
     ''' control's colours, with the first reading and the custom pictures; a click on the window
     ''' closes it and a click on a day tile opens it again.
     ''' </summary>

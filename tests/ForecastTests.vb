@@ -4,7 +4,7 @@
 Public Class ForecastTests
 
     ''' <summary>
-    ''' Job 2: the forecast for the coordinates, covering today and the next four days, in the
+    ''' The forecast for the coordinates, covering today and the next four days, in the
     ''' chosen units; a wrong key gives False and no forecast.
     ''' </summary>
     <Fact>
@@ -22,7 +22,7 @@ Public Class ForecastTests
     End Sub
 
     ''' <summary>
-    ''' Job 3: the first timer tick fetches for CityLat/CityLon in the chosen units and fills the
+    ''' The first timer tick fetches for CityLat/CityLon in the chosen units and fills the
     ''' Now values and MeteoData.
     ''' </summary>
     <Fact>
@@ -43,7 +43,7 @@ Public Class ForecastTests
     End Sub
 
     ''' <summary>
-    ''' Job 4: with CityAutoLocation on, the location device's position is fetched as soon as it
+    ''' With CityAutoLocation on, the location device's position is fetched as soon as it
     ''' is ready, before the first timer tick; without a position there is none; the position
     ''' keeps a dot decimal in a comma culture.
     ''' </summary>
@@ -69,7 +69,7 @@ Public Class ForecastTests
     End Sub
 
     ''' <summary>
-    ''' Job 10: a wrong key shows the error picture and blank Now values; EnableMeteo = False then
+    ''' A wrong key shows the error picture and blank Now values; EnableMeteo = False then
     ''' clears the view.
     ''' </summary>
     <Fact>
@@ -91,7 +91,7 @@ Public Class ForecastTests
     End Sub
 
     ''' <summary>
-    ''' Job 10: without an API key meteo switches itself off at the first tick, and the next tick
+    ''' Without an API key meteo switches itself off at the first tick, and the next tick
     ''' hides the views.
     ''' </summary>
     <Fact>

@@ -4,7 +4,7 @@
 Public Class ViewTests
 
     ''' <summary>
-    ''' Jobs 5 and 9: the icon view fills the control with the picture for the current code: a
+    ''' The icon view fills the control with the picture for the current code: a
     ''' custom picture over the built-in one, day or night by the code's letter.
     ''' </summary>
     <Fact>
@@ -27,7 +27,7 @@ Public Class ViewTests
     End Sub
 
     ''' <summary>
-    ''' Job 6: the caption cycles through the enabled values, min and max together, and wraps to
+    ''' The caption cycles through the enabled values, min and max together, and wraps to
     ''' the town after the date or, with the date off, after the last enabled value.
     ''' </summary>
     <Fact>
@@ -54,7 +54,7 @@ Public Class ViewTests
     End Sub
 
     ''' <summary>
-    ''' Job 7: no tile before the first fetch, then one tile per day from today, with the day's third
+    ''' No tile before the first fetch, then one tile per day from today, with the day's third
     ''' reading when it has more than two and its last one otherwise; DetailSeveralDays, ShowPic and
     ''' the units' wind speed reach the tiles. With no reading left today the tiles start tomorrow,
     ''' and each redraw releases the old tiles.
