@@ -242,7 +242,7 @@ Public Class ControlDays
 
         Dim Angle_Radians As Single
 
-        Angle_Radians = Single.Parse(CStr(Angle)) * Math.PI / 180
+        Angle_Radians = Angle * Math.PI / 180
 
         Sinus = Math.Sin(Angle_Radians)
         Cosinus = Math.Cos(Angle_Radians)
