@@ -287,8 +287,7 @@ Public Class FrmDayInfo
         Vent.Enabled = True
 
         ' Changement des icones et labels des 5 jours
-        ' Days count from today, or from the first reading when none is left for today.
-        Dim FirstDay As Date = If(CDate(PMeteo.list(0).dt_txt) > Now, CDate(PMeteo.list(0).dt_txt), Now)
+        Dim FirstDay As Date = FirstForecastDay()
         For jour As Integer = 0 To 4
             ' Recherche de l'index à affiché pour 1 jour
             Dim MIndex As Integer = -1

@@ -989,8 +989,7 @@ Partial Public Class Meteo
                     If PMeteo Is Nothing OrElse PMeteo.list Is Nothing Then Exit Select
                     'Page 5Days
                     Dim TempWidth As Double = Panel_MultiDays.Width / MNbDaysView
-                    ' Days count from today, or from the first reading when none is left for today.
-                    Dim FirstDay As Date = If(CDate(PMeteo.list(0).dt_txt) > Now, CDate(PMeteo.list(0).dt_txt), Now)
+                    Dim FirstDay As Date = FirstForecastDay()
                     For i = 0 To MNbDaysView - 1
                         Dim Pos As Integer = -1
                         Dim Nb As Integer = 0

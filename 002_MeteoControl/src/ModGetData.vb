@@ -28,6 +28,15 @@ Public Module ModGetData
     ''' </summary>
     Public InfoView As Boolean
 
+    ''' <summary>
+    ''' The day from which the tiles and the detail window's strip count their days: today, or the
+    ''' first reading's day when no reading is left for today.
+    ''' </summary>
+    Public Function FirstForecastDay() As Date
+        Dim First As Date = CDate(PMeteo.list(0).dt_txt)
+        Return If(First > Now, First, Now)
+    End Function
+
     ''' <summary>Return forecast data from OpenWeatherMap web query (imperial or metric system); the
     ''' environment variable OPENWEATHERMAP_URL, when set, replaces the service's base address</summary>
     ''' <param name="Clef">Webservice clef access</param>
